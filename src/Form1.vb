@@ -16,8 +16,6 @@ Partial Public Class Form1
     Private DownloadDuration As DateTime
     Private TextID As String
 
-    Public Property Downloddata_present1() As Boolean
-
     Private components As System.ComponentModel.IContainer
     Friend WithEvents FontColorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BackColorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
