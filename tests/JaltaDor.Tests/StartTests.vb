@@ -36,8 +36,8 @@ Public Class StartTests
         Using window As New Window
             Dim help As String = Ui.Run(Function() window.Form.HelpProvider1.HelpNamespace)
             Assert.Equal(Path.Combine(Application.StartupPath, "Myproject_1.chm"), help)
-            ' Under the test host the program's folder is where its assembly is.
-            Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "Myproject_1.chm")))
+            ' Under the test host the startup folder is the host's: the program's own is its build output.
+            Assert.True(File.Exists(Path.Combine(Logger.Stubs, "../src/bin/Debug/net48/Myproject_1.chm")))
         End Using
     End Sub
 
