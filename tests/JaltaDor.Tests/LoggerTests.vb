@@ -46,4 +46,155 @@ Public Class LoggerTests
                    Assert.True(w.Enabled)
                End Sub)
     End Sub
+
+    <Fact>
+    Public Sub AutoDetectFindsTheLogger()
+        Dim w As Form1 = Logger.Window
+        Ui.Run(Sub()
+                   w.Show()
+                   w.GetSerialPortNames()
+               End Sub)
+        Ui.Idle(w)
+        Ui.Run(Sub() w.Btnconnect.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Limpet connected on "), 20)
+        Assert.Equal("Disconnect", Ui.Run(Function() w.Btnconnect.Text))
+    End Sub
+
+    Private Sub Press(w As Form1, answer As String, click As Action)
+        Ui.Idle(w)
+        Ui.Answer(answer)
+        Ui.Run(click)
+    End Sub
+
+    <Fact>
+    Public Sub AutoSetDateTimeSetsTheLoggerClock()
+        Dim w As Form1 = logger.Connect()
+        Press(w, "Yes", Sub() w.DateTimebtn.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Date and time set to " & Format(Now, "yyyy/MM/dd")))
+    End Sub
+
+    <Fact>
+    Public Sub ClearLimpetDataEmptiesItsMemory()
+        Dim w As Form1 = logger.Connect()
+        Press(w, "Yes", Sub() w.BtnReset.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text = "Memory cleared" & vbCrLf)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadWithoutProgressInfoIsArchived()
+        Dim w As Form1 = logger.Connect()
+        Ui.Run(Sub() JaltaDor.My.Settings.Download_1 = "")
+        Press(w, "Yes", Sub() w.DownloadWithoutProgressInfoToolStripMenuItem.PerformClick())
+        Ui.WaitFor(Function() w.Enabled AndAlso w.TxtIn.Text.EndsWith("--Download completed--" & vbCrLf))
+        Assert.Contains("2026/12/01 11:59:24 0.200 002" & vbCrLf & "Records: 30", Ui.Run(Function() JaltaDor.My.Settings.Download_1))
+    End Sub
+
+    <Fact>
+    Public Sub StartLoggingShowsTheFirstSamples()
+        Dim w As Form1 = logger.Connect()
+        Press(w, "Yes", Sub() w.StartLoggingToolStripMenuItem.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Logging started in event mode"))
+        logger.Tip(2)
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains(Format(Now, "yyyy/MM/dd ")) AndAlso w.TxtIn.Text.EndsWith(" 0.200 002" & vbCrLf))
+    End Sub
+
+    <Fact>
+    Public Sub StopLoggingStopsAStartedLogging()
+        Dim w As Form1 = logger.Connect()
+        Press(w, "Yes", Sub() w.StartLoggingToolStripMenuItem.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Logging started in event mode"))
+        Ui.Idle(w)
+        Ui.Run(Sub() w.StopLoggingToolStripMenuItem.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.EndsWith("Logging has been stopped"))
+        Ui.Idle(w)
+        Ui.Run(Sub() w.StopLoggingToolStripMenuItem.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.EndsWith("Limpet was already stopped"))
+    End Sub
+
+    <Fact>
+    Public Sub FactoryResetRestoresTheLogger()
+        Dim w As Form1 = logger.Connect()
+        Press(w, "Yes", Sub() w.FactoryResetToolStripMenuItem.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Factory settings restored, memory cleared"))
+    End Sub
+
+    <Fact>
+    Public Sub SetLimpetIDRenamesTheLoggerAndKeepsTheID()
+        Dim w As Form1 = logger.Connect()
+        Ui.Run(Sub() w.SetLoggerIDToolStripMenuItem.PerformClick())
+        Dim setId As Form8 = Ui.Run(Function() Application.OpenForms.OfType(Of Form8)().Single())
+        Ui.Run(Sub() setId.TextLoggerID.Text = "Garden-7")
+        Press(w, "Yes", Sub() setId.Btn_SetID.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Limpet ID set to Garden-7"))
+        Assert.True(Ui.Run(Function() setId.IsDisposed))
+        Assert.Equal("Garden-7", Ui.Run(Function() JaltaDor.My.Settings.lastLoggerID))
+    End Sub
+
+    <Fact>
+    Public Sub CalibrationFactorAndUnitAreSetAndAnEmptyFactorIsRefused()
+        Dim w As Form1 = logger.Connect()
+        Ui.Run(Sub() w.CustomCalibationFactorToolStripMenuItem.PerformClick())
+        Dim cf As Form3 = Ui.Run(Function() Application.OpenForms.OfType(Of Form3)().Single())
+        Ui.Run(Sub()
+                   cf.CF_mode.SelectedIndex = 1
+                   cf.txtCalibrationFactor.Text = ""
+                   cf.SetCalibrationFactor.PerformClick()
+               End Sub)
+        Ui.WaitForBox("Select calibration Factor then press Set button.")
+        Ui.Answer("Yes")
+        Ui.Run(Sub()
+                   cf.txtCalibrationFactor.Text = "0.254"
+                   cf.SetCalibrationFactor.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Calibration factor set to 0.254, memory cleared"))
+        Threading.Thread.Sleep(2100)
+        Ui.Answer("Yes")
+        Ui.Run(Sub()
+                   cf.ComboBox1.Text = "inch"
+                   cf.Button1.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Unit set to inch, memory cleared"))
+    End Sub
+
+    <Fact>
+    Public Sub MemoryModeOverwriteIsSent()
+        Dim w As Form1 = logger.Connect()
+        Ui.Run(Sub() w.StopModeSettingToolStripMenuItem.PerformClick())
+        Dim mode As Form4 = Ui.Run(Function() Application.OpenForms.OfType(Of Form4)().Single())
+        Ui.Answer("Yes")
+        Ui.Run(Sub()
+                   mode.MemoryMode.SelectedIndex = 1
+                   mode.SetMemoryMode.PerformClick()
+               End Sub)
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Memory mode set to Overwrite oldest records when full"))
+    End Sub
+
+    <Fact>
+    Public Sub ConfigWizardStepsOpenTheirFormsAndStartLogging()
+        Dim w As Form1 = logger.Connect()
+        Ui.Run(Sub() w.Btn_ConfigWizard.PerformClick())
+        Dim wizard As Form7 = Ui.Run(Function() Application.OpenForms.OfType(Of Form7)().Single())
+        Ui.Run(Sub()
+                   wizard.Step1.PerformClick()
+                   wizard.Step2.PerformClick()
+                   wizard.Step3.PerformClick()
+                   Assert.True(Application.OpenForms.OfType(Of Form8)().Single().Visible)
+                   Assert.True(Application.OpenForms.OfType(Of Form3)().Single().Visible)
+                   Assert.True(Application.OpenForms.OfType(Of Form4)().Single().Visible)
+               End Sub)
+        Press(w, "Yes", Sub() wizard.Step4.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Logging started in event mode"))
+    End Sub
+
+    <Fact>
+    Public Sub PulledCableClosesThePortWarnsAndClosesTheWindow()
+        Dim w As Form1 = logger.Connect()
+        IO.File.Delete(logger.Port)
+        Dim handle As IntPtr = Ui.Run(Function() w.Handle)
+        Dim removal As Message = Message.Create(handle, &H219, New IntPtr(&H8004), IntPtr.Zero)
+        Dim wndProc As Reflection.MethodInfo = GetType(Form1).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Ui.Run(Sub() wndProc.Invoke(w, {removal}))
+        Ui.WaitForBox("Limpet disconnected on " & logger.Port & ".")
+        Assert.True(Ui.Run(Function() w.IsDisposed))
+    End Sub
 End Class

@@ -81,7 +81,7 @@ Public Module Ui
             If box.GetType().Namespace <> "System.Windows.Forms" OrElse Not box.Visible Then Continue For
             Dim buttons As List(Of Button) = AllButtons(box).ToList()
             Dim press As String = If(buttons.Any(Function(b) Label(b) = "OK"), "OK", If(buttons.Any(Function(b) Label(b) = "Save"), "Save", "No"))
-            If answers.Count > 0 Then press = answers.Dequeue()
+            If answers.Count > 0 AndAlso buttons.Any(Function(b) Label(b) = answers.Peek()) Then press = answers.Dequeue()
             Dim text As FieldInfo = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             seen.Add(If(text IsNot Nothing, CStr(text.GetValue(box)), box.Text))
             buttons.First(Function(b) Label(b) = press).PerformClick()
