@@ -17,8 +17,7 @@ Public Class LoggerTests
                    JaltaDor.My.Settings.LimpetInfo_1 = "older"
                    JaltaDor.My.Settings.LimpetInfo_2 = ""
                End Sub)
-        Ui.Answer("Yes")
-        Ui.Run(Sub() w.BtnMenu.PerformClick())
+        Ui.Confirm(w, Sub() w.BtnMenu.PerformClick())
         Ui.WaitFor(Function() w.TxtIn.Text.EndsWith("Status: logging OFF." & vbCrLf & "-----" & vbCrLf))
         Ui.Idle(w)
         Ui.Run(Sub()
@@ -33,9 +32,7 @@ Public Class LoggerTests
     Public Sub DownloadIsArchivedAsDataFile1AndLoaded()
         Dim w As Form1 = logger.Connect()
         Ui.Run(Sub() w.LoadDataComboBox.SelectedIndex = 1)
-        Ui.Idle(w)
-        Ui.Answer("Yes")
-        Ui.Run(Sub() w.BtnDownload.PerformClick())
+        Ui.Confirm(w, Sub() w.BtnDownload.PerformClick())
         Ui.WaitFor(Function() w.LoaddataTextBox.Text.Contains("2026/12/01 11:59:24 0.200 002"), 20)
         Ui.Idle(w)
         Ui.WaitForBox("Total sample downloaded = 30")
@@ -60,23 +57,17 @@ Public Class LoggerTests
         Assert.Equal("Disconnect", Ui.Run(Function() w.Btnconnect.Text))
     End Sub
 
-    Private Sub Press(w As Form1, answer As String, click As Action)
-        Ui.Idle(w)
-        Ui.Answer(answer)
-        Ui.Run(click)
-    End Sub
-
     <Fact>
     Public Sub AutoSetDateTimeSetsTheLoggerClock()
         Dim w As Form1 = logger.Connect()
-        Press(w, "Yes", Sub() w.DateTimebtn.PerformClick())
+        Ui.Confirm(w, Sub() w.DateTimebtn.PerformClick())
         Ui.WaitFor(Function() w.TxtIn.Text.Contains("Date and time set to " & Format(Now, "yyyy/MM/dd")))
     End Sub
 
     <Fact>
     Public Sub ClearLimpetDataEmptiesItsMemory()
         Dim w As Form1 = logger.Connect()
-        Press(w, "Yes", Sub() w.BtnReset.PerformClick())
+        Ui.Confirm(w, Sub() w.BtnReset.PerformClick())
         Ui.WaitFor(Function() w.TxtIn.Text = "Memory cleared" & vbCrLf)
     End Sub
 
@@ -84,7 +75,7 @@ Public Class LoggerTests
     Public Sub DownloadWithoutProgressInfoIsArchived()
         Dim w As Form1 = logger.Connect()
         Ui.Run(Sub() JaltaDor.My.Settings.Download_1 = "")
-        Press(w, "Yes", Sub() w.DownloadWithoutProgressInfoToolStripMenuItem.PerformClick())
+        Ui.Confirm(w, Sub() w.DownloadWithoutProgressInfoToolStripMenuItem.PerformClick())
         Ui.WaitFor(Function() w.Enabled AndAlso w.TxtIn.Text.EndsWith("--Download completed--" & vbCrLf))
         Assert.Contains("2026/12/01 11:59:24 0.200 002" & vbCrLf & "Records: 30", Ui.Run(Function() JaltaDor.My.Settings.Download_1))
     End Sub
@@ -92,7 +83,7 @@ Public Class LoggerTests
     <Fact>
     Public Sub StartLoggingShowsTheFirstSamples()
         Dim w As Form1 = logger.Connect()
-        Press(w, "Yes", Sub() w.StartLoggingToolStripMenuItem.PerformClick())
+        Ui.Confirm(w, Sub() w.StartLoggingToolStripMenuItem.PerformClick())
         Ui.WaitFor(Function() w.TxtIn.Text.Contains("Logging started in event mode"))
         logger.Tip(2)
         Ui.WaitFor(Function() w.TxtIn.Text.Contains(Format(Now, "yyyy/MM/dd ")) AndAlso w.TxtIn.Text.EndsWith(" 0.200 002" & vbCrLf))
@@ -101,7 +92,7 @@ Public Class LoggerTests
     <Fact>
     Public Sub StopLoggingStopsAStartedLogging()
         Dim w As Form1 = logger.Connect()
-        Press(w, "Yes", Sub() w.StartLoggingToolStripMenuItem.PerformClick())
+        Ui.Confirm(w, Sub() w.StartLoggingToolStripMenuItem.PerformClick())
         Ui.WaitFor(Function() w.TxtIn.Text.Contains("Logging started in event mode"))
         Ui.Idle(w)
         Ui.Run(Sub() w.StopLoggingToolStripMenuItem.PerformClick())
@@ -114,7 +105,7 @@ Public Class LoggerTests
     <Fact>
     Public Sub FactoryResetRestoresTheLogger()
         Dim w As Form1 = logger.Connect()
-        Press(w, "Yes", Sub() w.FactoryResetToolStripMenuItem.PerformClick())
+        Ui.Confirm(w, Sub() w.FactoryResetToolStripMenuItem.PerformClick())
         Ui.WaitFor(Function() w.TxtIn.Text.Contains("Factory settings restored, memory cleared"))
     End Sub
 
@@ -124,7 +115,7 @@ Public Class LoggerTests
         Ui.Run(Sub() w.SetLoggerIDToolStripMenuItem.PerformClick())
         Dim setId As Form8 = Ui.Run(Function() Application.OpenForms.OfType(Of Form8)().Single())
         Ui.Run(Sub() setId.TextLoggerID.Text = "Garden-7")
-        Press(w, "Yes", Sub() setId.Btn_SetID.PerformClick())
+        Ui.Confirm(w, Sub() setId.Btn_SetID.PerformClick())
         Ui.WaitFor(Function() w.TxtIn.Text.Contains("Limpet ID set to Garden-7"))
         Assert.True(Ui.Run(Function() setId.IsDisposed))
         Assert.Equal("Garden-7", Ui.Run(Function() JaltaDor.My.Settings.lastLoggerID))
@@ -141,18 +132,16 @@ Public Class LoggerTests
                    cf.SetCalibrationFactor.PerformClick()
                End Sub)
         Ui.WaitForBox("Select calibration Factor then press Set button.")
-        Ui.Answer("Yes")
-        Ui.Run(Sub()
-                   cf.txtCalibrationFactor.Text = "0.254"
-                   cf.SetCalibrationFactor.PerformClick()
-               End Sub)
+        Ui.Confirm(w, Sub()
+                       cf.txtCalibrationFactor.Text = "0.254"
+                       cf.SetCalibrationFactor.PerformClick()
+                   End Sub)
         Ui.WaitFor(Function() w.TxtIn.Text.Contains("Calibration factor set to 0.254, memory cleared"))
         Threading.Thread.Sleep(2100)
-        Ui.Answer("Yes")
-        Ui.Run(Sub()
-                   cf.ComboBox1.Text = "inch"
-                   cf.Button1.PerformClick()
-               End Sub)
+        Ui.Confirm(w, Sub()
+                       cf.ComboBox1.Text = "inch"
+                       cf.Button1.PerformClick()
+                   End Sub)
         Ui.WaitFor(Function() w.TxtIn.Text.Contains("Unit set to inch, memory cleared"))
     End Sub
 
@@ -161,11 +150,10 @@ Public Class LoggerTests
         Dim w As Form1 = logger.Connect()
         Ui.Run(Sub() w.StopModeSettingToolStripMenuItem.PerformClick())
         Dim mode As Form4 = Ui.Run(Function() Application.OpenForms.OfType(Of Form4)().Single())
-        Ui.Answer("Yes")
-        Ui.Run(Sub()
-                   mode.MemoryMode.SelectedIndex = 1
-                   mode.SetMemoryMode.PerformClick()
-               End Sub)
+        Ui.Confirm(w, Sub()
+                       mode.MemoryMode.SelectedIndex = 1
+                       mode.SetMemoryMode.PerformClick()
+                   End Sub)
         Ui.WaitFor(Function() w.TxtIn.Text.Contains("Memory mode set to Overwrite oldest records when full"))
     End Sub
 
@@ -182,7 +170,7 @@ Public Class LoggerTests
                    Assert.True(Application.OpenForms.OfType(Of Form3)().Single().Visible)
                    Assert.True(Application.OpenForms.OfType(Of Form4)().Single().Visible)
                End Sub)
-        Press(w, "Yes", Sub() wizard.Step4.PerformClick())
+        Ui.Confirm(w, Sub() wizard.Step4.PerformClick())
         Ui.WaitFor(Function() w.TxtIn.Text.Contains("Logging started in event mode"))
     End Sub
 

@@ -58,9 +58,7 @@ Public Class OfflineTests
         Ui.Run(Sub() w.LimpetInfo2ToolStripMenuItem.PerformClick())
         Assert.StartsWith("Limpet Info File 2." & vbCrLf, Ui.Run(Function() w.TxtIn.Text))
         Assert.Contains("info two", Ui.Run(Function() w.TxtIn.Text))
-        Ui.Idle(w)
-        Ui.Answer("Yes")
-        Ui.Run(Sub() w.ClearAllLimpetInfoFilesToolStripMenuItem.PerformClick())
+        Ui.Confirm(w, Sub() w.ClearAllLimpetInfoFilesToolStripMenuItem.PerformClick())
         Assert.Equal({"", ""}, {Setting("LimpetInfo_1"), Setting("LimpetInfo_2")})
         Ui.WaitFor(Function() Not w.LimpetInfo1ToolStripMenuItem.Available AndAlso Not w.ClearAllLimpetInfoFilesToolStripMenuItem.Available)
     End Sub
@@ -72,9 +70,7 @@ Public Class OfflineTests
         Ui.WaitFor(Function() w.Download1ToolStripMenuItem.Available AndAlso w.Download1ToolStripMenuItem.Text = "T1_011226_120000_Event" AndAlso Not w.Download2ToolStripMenuItem.Available)
         Ui.Run(Sub() w.Download1ToolStripMenuItem.PerformClick())
         Assert.Contains("Data downloaded from" & vbCrLf & "Limpet data download", Ui.Run(Function() w.TxtIn.Text))
-        Ui.Idle(w)
-        Ui.Answer("Yes")
-        Ui.Run(Sub() w.ClearAllDataFilesToolStripMenuItem.PerformClick())
+        Ui.Confirm(w, Sub() w.ClearAllDataFilesToolStripMenuItem.PerformClick())
         Assert.Equal({"", ""}, {Setting("Download_1"), Setting("LoadItemList1")})
         Assert.Equal("Empty file", Ui.Run(Function() w.LoadDataComboBox.Items(1)))
         Ui.WaitFor(Function() Not w.Download1ToolStripMenuItem.Available)
@@ -178,12 +174,11 @@ Public Class OfflineTests
                End Sub)
         Ui.Run(Sub() w.SaveToolStripMenuItem.PerformClick())
         Assert.Equal("output box", File.ReadAllText(txt))
-        Ui.Answer("Yes")
-        Ui.Run(Sub()
-                   w.TxtIn.Text = "second"
-                   w.SaveFileDialog1.FileName = txt
-                   w.SaveToolStripMenuItem.PerformClick()
-               End Sub)
+        Ui.Confirm(w, Sub()
+                       w.TxtIn.Text = "second"
+                       w.SaveFileDialog1.FileName = txt
+                       w.SaveToolStripMenuItem.PerformClick()
+                   End Sub)
         Assert.Equal("second", File.ReadAllText(txt))
         Ui.WaitForBox("File already exists, would you like to replace it?")
         Dim csv As String = Path.ChangeExtension(txt, ".csv")

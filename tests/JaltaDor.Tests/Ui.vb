@@ -49,6 +49,13 @@ Public Module Ui
         Run(Sub() Array.ForEach(buttons, AddressOf answers.Enqueue))
     End Sub
 
+    ''' <summary>Once the window takes commands, clicks and answers Yes to the confirmation.</summary>
+    Public Sub Confirm(window As Form, click As Action)
+        Idle(window)
+        Answer("Yes")
+        Run(click)
+    End Sub
+
     Public Sub ForgetBoxes()
         Run(Sub() seen.Clear())
     End Sub
