@@ -123,7 +123,8 @@ Partial Class Form1
             CanExecute = True
 
         Catch
-
+            ' A failed write (a lost port) must not leave every later command blocked.
+            CanExecute = True
         End Try
 
 
@@ -200,7 +201,7 @@ Partial Class Form1
             If My.Settings.LoggerInfoPreCheck.EndsWith("Status: logging ON." + vbCrLf + "-----" + vbCrLf) = False And My.Settings.LoggerInfoPreCheck.EndsWith("Status: logging OFF." + vbCrLf + "-----" + vbCrLf) = False Then
                 Awake_control()
                 My.Settings.LoggerInfoPreCheck = ""
-                Sp.Write("1")
+                OutputNS("1")
                 Limpetinfo_bool = True
                 Await Task.Delay(1200)
             End If

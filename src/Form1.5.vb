@@ -119,7 +119,7 @@ Partial Public Class Form1
                     ' The text box is cleared before the command so that the device's reply
                     ' appears on its own.
                     TxtIn.Text = ""
-                    Sp.Write("BFR")
+                    OutputNS("BFR")
                 End If
                 ' No new command is accepted for 3 seconds after the reset is sent.
                 Await Task.Delay(3000)
@@ -173,6 +173,7 @@ Partial Public Class Form1
                 CanExecute = True
             End If
         Catch
+            CanExecute = True
         End Try
     End Sub
 
@@ -196,6 +197,7 @@ Partial Public Class Form1
                 CanExecute = True
             End If
         Catch
+            CanExecute = True
         End Try
     End Sub
 
@@ -236,6 +238,7 @@ Partial Public Class Form1
                 CanExecute = True
             End If
         Catch
+            CanExecute = True
         End Try
     End Sub
 

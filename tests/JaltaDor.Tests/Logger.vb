@@ -55,6 +55,12 @@ Public Class Logger
         device.StandardInput.Flush()
     End Sub
 
+    ''' <summary>Pulls the cable: the program's end of the link stays open, with nothing behind it.</summary>
+    Public Sub Unplug()
+        socat.Kill()
+        socat.WaitForExit()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim w As Form1 = Window
         Ui.Idle(w)

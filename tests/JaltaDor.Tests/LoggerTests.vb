@@ -58,6 +58,22 @@ Public Class LoggerTests
     End Sub
 
     <Fact>
+    Public Sub CommandsStayAvailableWhenTheLoggerIsLost()
+        Dim w As Form1 = logger.Connect()
+        logger.Unplug()
+        ' Each write fails; the next Confirm waits until the window takes commands again.
+        Ui.Confirm(w, Sub() w.BtnReset.PerformClick())
+        Ui.Confirm(w, Sub() w.BtnDownload.PerformClick())
+        Ui.Confirm(w, Sub() w.DownloadWithoutProgressInfoToolStripMenuItem.PerformClick())
+        Ui.Confirm(w, Sub() w.FactoryResetToolStripMenuItem.PerformClick())
+        Ui.Idle(w)
+        Ui.Run(Sub() w.StopLoggingToolStripMenuItem.PerformClick())
+        Ui.Confirm(w, Sub() w.BtnMenu.PerformClick())
+        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Failed to get Limpet current informations."))
+        Ui.Idle(w)
+    End Sub
+
+    <Fact>
     Public Sub AutoSetDateTimeSetsTheLoggerClock()
         Dim w As Form1 = logger.Connect()
         Ui.Confirm(w, Sub() w.DateTimebtn.PerformClick())
