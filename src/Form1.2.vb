@@ -91,6 +91,8 @@ Partial Public Class Form1
 
                             End If
                         Loop
+                        ' Lines came but none named the logger: the port is closed like a silent one.
+                        Sp.Close()
 
                     End If
 
@@ -163,6 +165,7 @@ Partial Public Class Form1
                         End If
 
                     Loop
+                    Sp.Close()
 
                 End If
 

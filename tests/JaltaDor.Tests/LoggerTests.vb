@@ -45,16 +45,26 @@ Public Class LoggerTests
     End Sub
 
     <Fact>
-    Public Sub AutoDetectFindsTheLogger()
-        Dim w As Form1 = Logger.Window
-        Ui.Run(Sub()
-                   w.Show()
-                   w.GetSerialPortNames()
-               End Sub)
-        Ui.Idle(w)
-        Ui.Run(Sub() w.Btnconnect.PerformClick())
-        Ui.WaitFor(Function() w.TxtIn.Text.Contains("Limpet connected on "), 20)
-        Assert.Equal("Disconnect", Ui.Run(Function() w.Btnconnect.Text))
+    Public Sub AutoDetectFindsTheLoggerPastAPortThatAnswersOtherLines()
+        ' Made after the logger's port, this one is listed and tried first.
+        Dim other As String = "/dev/ttyUSB95"
+        Dim chatty As Process = Process.Start("socat", $"pty,raw,echo=0,link={other} SYSTEM:""while true; do echo modem ready; sleep 0.1; done""")
+        Try
+            Ui.WaitFor(Function() IO.File.Exists(other))
+            Dim w As Form1 = Logger.Window
+            Ui.Run(Sub()
+                       w.Show()
+                       w.GetSerialPortNames()
+                   End Sub)
+            Ui.Idle(w)
+            Ui.Run(Sub() w.Btnconnect.PerformClick())
+            Ui.WaitFor(Function() w.TxtIn.Text.Contains("Limpet connected on " & logger.Port), 20)
+            Assert.Equal("Disconnect", Ui.Run(Function() w.Btnconnect.Text))
+        Finally
+            chatty.Kill()
+            chatty.WaitForExit()
+            IO.File.Delete(other)
+        End Try
     End Sub
 
     <Fact>
