@@ -40,9 +40,10 @@ Partial Public Class Form1
                         readline_bool = False
                     End Try
 
-                    ' A reply longer than 7 characters is not taken as a count. It is shown in
-                    ' TxtIn and the command is retried, up to three times.
-                    If line Is Nothing Or line.Length > 7 Then
+                    ' A reply that is not a number or is longer than 7 characters is not taken
+                    ' as a count. It is shown in TxtIn and the command is retried, up to three
+                    ' times.
+                    If line Is Nothing Or line.Length > 7 Or Not IsNumeric(line) Then
                         readline_bool = False
                         TxtIn.AppendText(line)
                     Else
@@ -126,9 +127,10 @@ Partial Public Class Form1
                 System.Threading.Thread.Sleep(500)
 
                 Dim percentComplete2 = (TxtIn.Lines.Length / ToolStripProgressBar1.Maximum) * 100
-                If percentComplete2 >= 0 And percentComplete2 <= 100 Then worker.ReportProgress(Math.Round(percentComplete2, 2))
-                ' The loop ends on either sample reaching 100%. Lines beyond the expected total
-                ' give values over 100, which still end it here but are not reported.
+                ' Lines beyond the expected total give values over 100, which are reported as
+                ' 100 so that the completion check sees the finished download.
+                If percentComplete2 >= 0 Then worker.ReportProgress(Math.Min(Math.Round(percentComplete2, 2), 100))
+                ' The loop ends on either sample reaching 100%.
                 If percentComplete2 >= 100 Or percentComplete1 >= 100 Then
                     e.Cancel = True
                     Exit For
@@ -150,9 +152,8 @@ Partial Public Class Form1
 
     Private Sub BackgroundWorker1_ProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
         Try
-            ' The bar is set from the raw line count. Counts above Maximum throw, and the empty
-            ' Catch leaves the bar where it was.
-            ToolStripProgressBar1.Value = TxtIn.Lines.Length
+            ' The bar is set from the raw line count, held at Maximum when more lines came.
+            ToolStripProgressBar1.Value = Math.Min(TxtIn.Lines.Length, ToolStripProgressBar1.Maximum)
             ToolStripStatusLabel2.Text = e.ProgressPercentage.ToString & "%"
         Catch ex As Exception
 

@@ -68,6 +68,21 @@ Public Class LoggerTests
     End Sub
 
     <Fact>
+    Public Sub DownloadWithALineMoreThanCountedStillCompletes()
+        Dim w As Form1 = logger.Connect()
+        ' A line after the completion marker takes the line count past the progress bar's maximum.
+        Dim extra As EventHandler = Sub() If w.TxtIn.Text.EndsWith("--Download completed--" & vbCrLf) Then w.TxtIn.AppendText(vbCrLf)
+        Ui.Run(Sub() AddHandler w.TxtIn.TextChanged, extra)
+        Try
+            Ui.Confirm(w, Sub() w.BtnDownload.PerformClick())
+            Ui.WaitForBox("Total sample downloaded = 30", 20)
+        Finally
+            Ui.Run(Sub() RemoveHandler w.TxtIn.TextChanged, extra)
+        End Try
+        Assert.Equal("Disconnect", Ui.Run(Function() w.Btnconnect.Text))
+    End Sub
+
+    <Fact>
     Public Sub CommandsStayAvailableWhenTheLoggerIsLost()
         Dim w As Form1 = logger.Connect()
         logger.Unplug()
