@@ -224,7 +224,7 @@ Partial Public Class Form1
 
         Dim Converting_data() = LoaddataTextBox.Lines
 
-        If Converting_data.Length < 7 Then  'Don't convert if there is no readable data
+        If Converting_data.Length < 8 Then  'Don't convert if there is no readable data
 
             ConvertedDataTextBox.AppendText(vbNewLine & "There is no valid data to be converted. Plese select a Data File or download data from your device." & vbNewLine)
             Exit Sub
@@ -319,9 +319,9 @@ Partial Public Class Form1
             ' Each row is stamped with its window's end time. The last window is clamped to the
             ' stop time of the data.
             If Start_date >= Conv_stoptime Then
-                textBox.AppendText(vbNewLine & Format(Conv_stoptime, "dd-MM-yyyy,HH:mm:ss,") & Points & "," & TotalCount.ToString("N0"))
+                textBox.AppendText(vbNewLine & Format(Conv_stoptime, "dd-MM-yyyy,HH:mm:ss,") & Points & "," & TotalCount.ToString("0"))
             Else
-                textBox.AppendText(vbNewLine & Format(Start_date, "dd-MM-yyyy,HH:mm:ss,") & Points & "," & TotalCount.ToString("N0"))
+                textBox.AppendText(vbNewLine & Format(Start_date, "dd-MM-yyyy,HH:mm:ss,") & Points & "," & TotalCount.ToString("0"))
             End If
 
         Loop

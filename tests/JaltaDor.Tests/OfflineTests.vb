@@ -119,6 +119,8 @@ Public Class OfflineTests
     <Fact>
     Public Sub ConvertTakesTheIntervalInHours()
         Assert.EndsWith(vbCrLf & "01-12-2026,10:01:00,0.200,2" & vbCrLf & "01-12-2026,10:40:10,0.200,9", Convert(1, 1, Tips))
+        ' A total of a thousand or more keeps to one CSV column.
+        Assert.EndsWith(vbCrLf & "01-12-2026,10:00:40,0.200,1000", Convert(1, 1, "2026/12/01 10:00:10 0.200 999", "2026/12/01 10:00:40 0.200 001"))
     End Sub
 
     <Fact>
@@ -130,10 +132,10 @@ Public Class OfflineTests
                    w.ConvertBtn.PerformClick()
                End Sub)
         Assert.Equal("Load data before converting." & vbCrLf, Ui.Run(Function() w.ConvertedDataTextBox.Text))
-        Ui.Run(Sub() w.LoadDataComboBox.SelectedIndex = 1)
-        Ui.Idle(w)
+        ' A Data File of three lines loads as seven, one short of the first record's line.
+        Settings("Download_2", "Limpet data download" & vbCrLf & "Limpet ID: T1" & vbCrLf & "Unit: mm")
         Ui.Run(Sub()
-                   w.LoadDataComboBox.SelectedIndex = 0
+                   w.LoadDataComboBox.SelectedIndex = 2
                    w.ConvertBtn.PerformClick()
                End Sub)
         Assert.Contains("There is no valid data to be converted.", Ui.Run(Function() w.ConvertedDataTextBox.Text))
