@@ -50,10 +50,11 @@ Partial Public Class Form1
                         ' The connected port counts as present only if it still appears in the
                         ' current port list. Removing some other device leaves the connection
                         ' alone.
+                        connected_port_present = False
                         For Each as_string As String In My.Computer.Ports.SerialPortNames()
                             If connected_port = as_string Then
                                 connected_port_present = True
-                                Exit Sub
+                                Exit For
                             Else
                                 connected_port_present = False
                             End If
@@ -141,7 +142,7 @@ Partial Public Class Form1
                     now1 = Now
                     difference = now1.Subtract(now2)
                 Loop
-                sleep_state = True
+                sleep_state = False
             End If
         Catch
         End Try
