@@ -368,7 +368,9 @@ Partial Public Class Form1
                 MessageBox.Show("Data successfully save to " & SaveFileDialog1.FileName)
                 SaveFileDialog1.FileName = ""
             Catch ex As Exception
-
+                ' A cancelled dialog leaves no file name and needs no message.
+                If SaveFileDialog1.FileName <> "" Then MessageBox.Show("Data could not be saved to " & SaveFileDialog1.FileName & "." & vbCrLf & ex.Message, "Save")
+                SaveFileDialog1.FileName = ""
             End Try
 
         End If
@@ -432,7 +434,9 @@ Partial Public Class Form1
                 MessageBox.Show("Data successfully save to " & SaveFileDialog2.FileName)
                 SaveFileDialog2.FileName = ""
             Catch ex As Exception
-
+                ' A cancelled dialog leaves no file name and needs no message.
+                If SaveFileDialog2.FileName <> "" Then MessageBox.Show("Data could not be saved to " & SaveFileDialog2.FileName & "." & vbCrLf & ex.Message, "Save")
+                SaveFileDialog2.FileName = ""
             End Try
 
         End If
