@@ -18,13 +18,12 @@ Partial Public Class Form1
                 Title = "Clearing all Limpet info files"
                 Response = MessageBox.Show(msg, Title, MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
 
-                ' 7 and 6 are the numeric values of DialogResult.No and DialogResult.Yes.
-                If Response = 7 Then
+                If Response = DialogResult.No Then
                     ' Leaving through Exit Try skips the reset below, so the flag is restored here
                     ' first.
                     CanExecute = True
                     Exit Try    ' Cancel clear all memory
-                ElseIf Response = 6 Then
+                ElseIf Response = DialogResult.Yes Then
 
                     My.Settings.LimpetInfo_1 = ""
                     My.Settings.LimpetInfo_2 = ""
@@ -57,10 +56,10 @@ Partial Public Class Form1
                 Title = "Clearing all data in Downloaded Data Files"
                 Response = MessageBox.Show(msg, Title, MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
 
-                If Response = 7 Then
+                If Response = DialogResult.No Then
                     CanExecute = True
                     Exit Try
-                ElseIf Response = 6 Then
+                ElseIf Response = DialogResult.Yes Then
 
 
                     My.Settings.Download_1 = ""
@@ -74,9 +73,9 @@ Partial Public Class Form1
                     ' One placeholder plus five entries keeps indexes 1–5 matching the five
                     ' download records.
                     Me.LoadDataComboBox.Items.Clear()   ' Reload the comboboxes to make sure that the options are empty
-                    Me.LoadDataComboBox.Items.Add(("Select Data File"))
+                    Me.LoadDataComboBox.Items.Add("Select Data File")
                     For loadindex As Integer = 1 To 5
-                        Me.LoadDataComboBox.Items.Add(("Empty file"))
+                        Me.LoadDataComboBox.Items.Add("Empty file")
                     Next
 
                     My.Settings.LoadItemList1 = ""
@@ -111,11 +110,11 @@ Partial Public Class Form1
             ' Download_5.
             Select Case LoadDataComboBox.SelectedIndex
 
-                Case "0"
+                Case 0
 
                     LoaddataTextBox.AppendText(vbNewLine & "Download data from the logger then select a file in 'File Browser' to load data. ")
 
-                Case "1"
+                Case 1
 
                     ' Comparing a String with Nothing treats it as "", so a record cleared to ""
                     ' also shows the no-data message.
@@ -126,7 +125,7 @@ Partial Public Class Form1
                     End If
                     LoaddataTextBox.AppendText(vbNewLine & star_separator)
 
-                Case "2"
+                Case 2
 
                     If My.Settings.Download_2 <> Nothing Then
                         LoaddataTextBox.Text = vbNewLine & star_separator & vbNewLine & "Data downloaded from" & vbNewLine & My.Settings.Download_2
@@ -135,7 +134,7 @@ Partial Public Class Form1
                     End If
                     LoaddataTextBox.AppendText(vbNewLine & star_separator)
 
-                Case "3"
+                Case 3
 
                     If My.Settings.Download_3 <> Nothing Then
                         LoaddataTextBox.Text = vbNewLine & star_separator & vbNewLine & "Data downloaded from" & vbNewLine & My.Settings.Download_3
@@ -144,7 +143,7 @@ Partial Public Class Form1
                     End If
                     LoaddataTextBox.AppendText(vbNewLine & star_separator)
 
-                Case "4"
+                Case 4
 
                     If My.Settings.Download_4 <> Nothing Then
                         LoaddataTextBox.Text = vbNewLine & star_separator & vbNewLine & "Data downloaded from" & vbNewLine & My.Settings.Download_4
@@ -153,7 +152,7 @@ Partial Public Class Form1
                     End If
                     LoaddataTextBox.AppendText(vbNewLine & star_separator)
 
-                Case "5"
+                Case 5
 
                     If My.Settings.Download_5 <> Nothing Then
                         LoaddataTextBox.Text = vbNewLine & star_separator & vbNewLine & "Data downloaded from" & vbNewLine & My.Settings.Download_5
@@ -182,8 +181,8 @@ Partial Public Class Form1
             Title = "Start Logging"
             Response = MessageBox.Show(msg, Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) ' Display message.
 
-            If Response = 7 Then ' Respond to message and take action.
-            ElseIf Response = 6 Then
+            If Response = DialogResult.No Then ' Respond to message and take action.
+            ElseIf Response = DialogResult.Yes Then
                 ' Time is synchronised before the logging command is sent.
                 Datetime_auto_adjust()
                 OutputNS("51EM")

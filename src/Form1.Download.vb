@@ -57,7 +57,7 @@ Partial Public Class Form1
                 ' below 20 and the routine exits after sending 3, without starting the worker.
                 If dataNumber < 20 Then
                     TxtIn.Text = ""
-                    Sp.Write(3)
+                    Sp.Write("3")
                     Exit Sub
                 End If
 
@@ -74,8 +74,8 @@ Partial Public Class Form1
                 Downloddata_present1 = True
                 ' The start time is taken after 3 is written, so the reported duration covers the
                 ' transfer only.
-                Sp.Write(3)
-                DownloadDuration = New DateTime(Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, Now.Second, Now.Millisecond)
+                Sp.Write("3")
+                DownloadDuration = Now
                 ' RunWorkerAsync throws if the worker is already running.
                 If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync()
 
@@ -173,7 +173,7 @@ Partial Public Class Form1
 
             Enabled = True
             ToolStripStatusLabel2.Text = ""
-            Dim DownloadEnd As DateTime = New DateTime(Now.Year, Now.Month, Now.Day, Now.Hour, Now.Minute, Now.Second, Now.Millisecond)
+            Dim DownloadEnd As DateTime = Now
             Dim DownloadDuration1 As TimeSpan
             DownloadDuration1 = DownloadEnd.Subtract(DownloadDuration)
             Dim singular_minute As String
@@ -181,17 +181,17 @@ Partial Public Class Form1
             Dim singular_milli As String
             ' Plural is used only for values over 1, so 0 and 1 take the singular word. Only the
             ' Minutes component is shown, not hours.
-            If DownloadDuration1.Minutes.ToString > 1 Then
+            If DownloadDuration1.Minutes > 1 Then
                 singular_minute = " minutes "
             Else
                 singular_minute = " minute "
             End If
-            If DownloadDuration1.Seconds.ToString > 1 Then
+            If DownloadDuration1.Seconds > 1 Then
                 singular_second = " seconds "
             Else
                 singular_second = " second "
             End If
-            If DownloadDuration1.Milliseconds.ToString > 1 Then
+            If DownloadDuration1.Milliseconds > 1 Then
                 singular_milli = " milliseconds"
             Else
                 singular_milli = " millisecond"
@@ -277,7 +277,6 @@ Partial Public Class Form1
         For i = 0 To TextLines.GetUpperBound(0)
             Try
                 TextID = TextLines(i)
-                Dim index_length = TextID.Length
                 ' If the header row is already present, the text has been converted before, so
                 ' nothing is converted again.
                 If TextID.Contains("Limpet ID, Date, Time, Rainfall") Then
@@ -304,10 +303,10 @@ Partial Public Class Form1
                 ' Only fixed-width rows of 29 or 30 characters are converted. Mid is 1-based: date
                 ' is columns 1-10, time 12-19, CF 21-25 and count 27-29.
                 If length_string = 29 Or length_string = 30 Then
-                    Dim l1 As String = Microsoft.VisualBasic.Mid(currentstring, 1, 10) ' date
-                    Dim l2 As String = Microsoft.VisualBasic.Mid(currentstring, 12, 8)  'time
-                    Dim l3 As Double = (Microsoft.VisualBasic.Mid(currentstring, 21, 5)) ' CF
-                    Dim l4 As Integer = (Microsoft.VisualBasic.Mid(currentstring, 27, 3)) ' Count
+                    Dim l1 As String = Mid(currentstring, 1, 10) ' date
+                    Dim l2 As String = Mid(currentstring, 12, 8)  'time
+                    Dim l3 As Double = Mid(currentstring, 21, 5) ' CF
+                    Dim l4 As Integer = Mid(currentstring, 27, 3) ' Count
                     ' Rainfall is count times CF. For example, CF 0.200 with count 015 gives 3.000
                     ' after N3 formatting.
                     l3 = l4 * l3

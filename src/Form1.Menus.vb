@@ -79,7 +79,7 @@ Partial Public Class Form1
                                 Btnconnect.Text = "Disconnect"
                                 PRIVARA_Logger_Connected = True
                                 TxtIn.AppendText(Environment.NewLine & "Limpet connected on " & Sp.PortName & Environment.NewLine)
-                                connected_port = Sp.PortName.ToString
+                                connected_port = Sp.PortName
 
                                 ComPort.Enabled = False
 
@@ -156,7 +156,7 @@ Partial Public Class Form1
                             Btnconnect.Text = "Disconnect"
                             PRIVARA_Logger_Connected = True
                             TxtIn.AppendText(Environment.NewLine & "Limpet connected on " & Sp.PortName & Environment.NewLine)
-                            connected_port = Sp.PortName.ToString
+                            connected_port = Sp.PortName
 
                             ComPort.Enabled = False
 

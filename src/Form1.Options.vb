@@ -222,7 +222,7 @@ Partial Public Class Form1
                         Awake_control()
                         TxtIn.Text = ""
 
-                        Sp.Write(3)
+                        Sp.Write("3")
 
                         ' The whole form stays disabled until Timer2 either sees the
                         ' completion marker or detects a stall. Setting download2_check starts
