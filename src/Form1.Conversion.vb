@@ -203,10 +203,10 @@ Partial Public Class Form1
         Dim Conv_stoptime As Date
         Dim Interval_Seconds As Double
         Dim TotalCount As Double
-        Dim Points As String
+        Dim CF As String
         Dim Line As Integer
         Dim OutputData As String
-        Dim Last_Count As Double
+        Dim Start_Seconds As Double
         ' Output is built in this off-screen box and copied over once at the end. Until then the
         ' visible box shows only the progress message.
         Dim textBox = New TextBox
@@ -233,7 +233,7 @@ Partial Public Class Form1
         OutputData = Converting_data(7)
 
         Start_date = CDate(Mid(OutputData, 1, 19))
-        Last_Count = Mid(OutputData, 18, 2)
+        Start_Seconds = Mid(OutputData, 18, 2)
 
         OutputData = Converting_data(Converting_data.GetUpperBound(0) - 3)
 
@@ -241,7 +241,7 @@ Partial Public Class Form1
 
         ' These five characters after the timestamp are repeated unchanged as the CF column of
         ' every output row.
-        Points = Mid(OutputData, 21, 5)
+        CF = Mid(OutputData, 21, 5)
 
         ' Index 0 means minutes, any other index hours. Example: 15 gives 900 s; 2 hours gives
         ' 7200 s.
@@ -268,7 +268,7 @@ Partial Public Class Form1
 
         ' Add withdrawed time from Limpet Info File to get the logged time interval
         Start_date = Start_date.AddMinutes(RoundedUpValue.Value)
-        Start_date = Start_date.AddSeconds(-Last_Count - Interval_Seconds)
+        Start_date = Start_date.AddSeconds(-Start_Seconds - Interval_Seconds)
         ConvertedDataTextBox.Text = ("Converting data. Please wait ....")
 
         ' The pause lets the progress message appear before the inputs are disabled.
@@ -290,18 +290,18 @@ Partial Public Class Form1
                                For Line = 7 To Converting_data.GetUpperBound(0) - 3
 
                                    Try
-                                       Dim nextDate = Converting_data(Line)
+                                       Dim recordLine = Converting_data(Line)
 
                                        ' Only 29- or 30-character lines are treated as tip
                                        ' records; their count is read from characters 27–29. Lines
                                        ' that fail to parse are skipped by the empty Catch.
-                                       If (nextDate.Length = 29 Or nextDate.Length = 30) Then
-                                           Dim dateValue As Date = CDate(Mid(nextDate, 1, 19))
+                                       If (recordLine.Length = 29 Or recordLine.Length = 30) Then
+                                           Dim dateValue As Date = CDate(Mid(recordLine, 1, 19))
                                            ' Each window is half-open, from its start up to but
                                            ' excluding start plus interval, so a tip stamped
                                            ' exactly on a boundary is counted in one window only.
                                            If dateValue >= Start_date And dateValue < Start_date.AddSeconds(Interval_Seconds) Then
-                                               Dim newValue As Integer = CInt(Mid(nextDate, 27, 3))
+                                               Dim newValue As Integer = CInt(Mid(recordLine, 27, 3))
                                                TotalCount = newValue + TotalCount
                                            End If
                                        End If
@@ -318,9 +318,9 @@ Partial Public Class Form1
             ' Each row is stamped with its window's end time. The last window is clamped to the
             ' stop time of the data.
             If Start_date >= Conv_stoptime Then
-                textBox.AppendText(vbNewLine & Format(Conv_stoptime, "dd-MM-yyyy,HH:mm:ss,") & Points & "," & TotalCount.ToString("0"))
+                textBox.AppendText(vbNewLine & Format(Conv_stoptime, "dd-MM-yyyy,HH:mm:ss,") & CF & "," & TotalCount.ToString("0"))
             Else
-                textBox.AppendText(vbNewLine & Format(Start_date, "dd-MM-yyyy,HH:mm:ss,") & Points & "," & TotalCount.ToString("0"))
+                textBox.AppendText(vbNewLine & Format(Start_date, "dd-MM-yyyy,HH:mm:ss,") & CF & "," & TotalCount.ToString("0"))
             End If
 
         Loop

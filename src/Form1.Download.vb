@@ -18,8 +18,8 @@ Partial Public Class Form1
     Dim download2_check = False
 
     Dim length_download2 As Integer = 0
-    ReadOnly TrialTest As New TextBox
-    Public Property Downloddata_present1 As Boolean = False
+    ReadOnly DownloadBuffer As New TextBox
+    Public Property DownloadRunning As Boolean = False
 
     'Required by the Windows Form Designer
 
@@ -71,11 +71,11 @@ Partial Public Class Form1
 
                 ' This flag is True only while a download is running. Both completion branches
                 ' clear it.
-                Downloddata_present1 = True
+                DownloadRunning = True
                 ' The start time is taken after 3 is written, so the reported duration covers the
                 ' transfer only.
                 Sp.Write("3")
-                DownloadDuration = Now
+                DownloadStart = Now
                 ' RunWorkerAsync throws if the worker is already running.
                 If Not BackgroundWorker1.IsBusy Then BackgroundWorker1.RunWorkerAsync()
 
@@ -169,45 +169,45 @@ Partial Public Class Form1
             ToolStripProgressBar1.Visible = False
             ToolStripProgressBar1.Value = 0
             ToolStripStatusLabel2.Visible = False
-            Downloddata_present1 = False
+            DownloadRunning = False
 
             Enabled = True
             ToolStripStatusLabel2.Text = ""
             Dim DownloadEnd As DateTime = Now
-            Dim DownloadDuration1 As TimeSpan
-            DownloadDuration1 = DownloadEnd.Subtract(DownloadDuration)
-            Dim singular_minute As String
-            Dim singular_second As String
-            Dim singular_milli As String
+            Dim DownloadDuration As TimeSpan
+            DownloadDuration = DownloadEnd.Subtract(DownloadStart)
+            Dim minute_unit As String
+            Dim second_unit As String
+            Dim milli_unit As String
             ' Plural is used only for values over 1, so 0 and 1 take the singular word. Only the
             ' Minutes component is shown, not hours.
-            If DownloadDuration1.Minutes > 1 Then
-                singular_minute = " minutes "
+            If DownloadDuration.Minutes > 1 Then
+                minute_unit = " minutes "
             Else
-                singular_minute = " minute "
+                minute_unit = " minute "
             End If
-            If DownloadDuration1.Seconds > 1 Then
-                singular_second = " seconds "
+            If DownloadDuration.Seconds > 1 Then
+                second_unit = " seconds "
             Else
-                singular_second = " second "
+                second_unit = " second "
             End If
-            If DownloadDuration1.Milliseconds > 1 Then
-                singular_milli = " milliseconds"
+            If DownloadDuration.Milliseconds > 1 Then
+                milli_unit = " milliseconds"
             Else
-                singular_milli = " millisecond"
+                milli_unit = " millisecond"
             End If
 
             ' The data file is loaded before the result box is shown.
             Auto_LoadDataFile()
 
-            MsgBox("Total sample downloaded = " & ToolStripProgressBar1.Maximum - 7 & Environment.NewLine & Environment.NewLine & "Download data completed successfully." & Environment.NewLine & Environment.NewLine & "Download duration = " & DownloadDuration1.Minutes.ToString("D2") & singular_minute & DownloadDuration1.Seconds.ToString("D2") & singular_second & DownloadDuration1.Milliseconds.ToString("D3") & singular_milli, MsgBoxStyle.Information, "Download result")
+            MsgBox("Total sample downloaded = " & ToolStripProgressBar1.Maximum - 7 & Environment.NewLine & Environment.NewLine & "Download data completed successfully." & Environment.NewLine & Environment.NewLine & "Download duration = " & DownloadDuration.Minutes.ToString("D2") & minute_unit & DownloadDuration.Seconds.ToString("D2") & second_unit & DownloadDuration.Milliseconds.ToString("D3") & milli_unit, MsgBoxStyle.Information, "Download result")
 
 
         Else
             ToolStripProgressBar1.Visible = False
             ToolStripProgressBar1.Value = 0
             ToolStripStatusLabel2.Visible = False
-            Downloddata_present1 = False
+            DownloadRunning = False
 
             Enabled = True
             ToolStripStatusLabel2.Text = ""

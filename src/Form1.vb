@@ -13,7 +13,7 @@ Partial Public Class Form1
     Const DBT_DEVICEREMOVECOMPLETE As Int32 = &H8004
     Private connected_port As String
     Private connected_port_present As Boolean
-    Private DownloadDuration As DateTime
+    Private DownloadStart As DateTime
     Private TextID As String
 
     Private components As System.ComponentModel.IContainer
@@ -51,14 +51,14 @@ Partial Public Class Form1
                         ' current port list. Removing some other device leaves the connection
                         ' alone.
                         connected_port_present = False
-                        For Each as_string As String In My.Computer.Ports.SerialPortNames()
-                            If connected_port = as_string Then
+                        For Each port_name As String In My.Computer.Ports.SerialPortNames()
+                            If connected_port = port_name Then
                                 connected_port_present = True
                                 Exit For
                             Else
                                 connected_port_present = False
                             End If
-                        Next as_string
+                        Next port_name
 
                         ' The cable was pulled while connected. Close the port and reset the
                         ' connection state and status bar first, then warn, then close the whole
@@ -74,7 +74,7 @@ Partial Public Class Form1
                             PRIVARA_Logger_Connected = False
                             ToolStripProgressBar1.Visible = False
                             ToolStripStatusLabel2.Visible = False
-                            Downloddata_present1 = False
+                            DownloadRunning = False
                             Me.Enabled = True
                             Btnconnect.Text = "Connect"
                             TxtIn.AppendText(Environment.NewLine + "Limpet Disconnected" + Environment.NewLine)
@@ -148,7 +148,7 @@ Partial Public Class Form1
         End Try
     End Sub
     Private Sub ShowString(ByVal myString As String)  'This fuction collects data from serial port into a string
-        ' Main GUI window_00 for all th PRIVARA limpet information
+        ' Main GUI window for all th PRIVARA limpet information
         If LoggerInfoPreCheck_bool = False Then
             TxtIn.AppendText(myString)
         Else
@@ -160,9 +160,9 @@ Partial Public Class Form1
         ' The marker must be followed by CR LF, which is Chr(13) & Chr(10). When it is, the whole
         ' collected text replaces the main window contents and the collector is cleared for the
         ' next download.
-        If TrialTest.Text.EndsWith("--Download completed--" & Chr(13) & Chr(10)) Then
-            TxtIn.Text = TrialTest.Text 'populate the main window_00
-            TrialTest.Clear() 'clear the variable used to pull data from logger
+        If DownloadBuffer.Text.EndsWith("--Download completed--" & Chr(13) & Chr(10)) Then
+            TxtIn.Text = DownloadBuffer.Text 'populate the main window
+            DownloadBuffer.Clear() 'clear the variable used to pull data from logger
         End If
     End Sub
     Private Sub SerialPort_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles Sp.DataReceived
